@@ -1,0 +1,63 @@
+Friend Partial Class frm_Principal
+	Inherits System.Windows.Forms.Form
+#Region "Código gerado pelo Windows Form Designer "
+	Public WithEvents Label3 As System.Windows.Forms.Label
+	Public WithEvents lbl_StatusDoDispositivo As System.Windows.Forms.Label
+	Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+	Public WithEvents bt_SolicitaStatusGenerico As System.Windows.Forms.Button
+	Public WithEvents chk_StatusGenericoAutomatico As System.Windows.Forms.CheckBox
+	Public WithEvents chk_StatusGenericoSempre1 As System.Windows.Forms.CheckBox
+	Public WithEvents chk_StatusGenericoSempre0 As System.Windows.Forms.CheckBox
+	Public WithEvents chk_FalhaInterna As System.Windows.Forms.CheckBox
+	Public WithEvents chk_BufferRecepcaoVazio As System.Windows.Forms.CheckBox
+	Public WithEvents chk_BufferRecepcaoCheio As System.Windows.Forms.CheckBox
+	Public WithEvents chk_SensorGaveta As System.Windows.Forms.CheckBox
+	Public WithEvents chk_TampaAberta As System.Windows.Forms.CheckBox
+	Public WithEvents lbl_StatusTipoGenerico As System.Windows.Forms.Label
+	Public WithEvents Label10 As System.Windows.Forms.Label
+	Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+	Public WithEvents Opt_PortaUSB As System.Windows.Forms.RadioButton
+	Public WithEvents cmb_PortaParalela As System.Windows.Forms.ComboBox
+	Public WithEvents cmb_PortaSerial As System.Windows.Forms.ComboBox
+	Public WithEvents bt_FecharPorta As System.Windows.Forms.Button
+	Public WithEvents bt_AbrirPorta As System.Windows.Forms.Button
+	Public WithEvents cmb_ControlFluxo As System.Windows.Forms.ComboBox
+	Public WithEvents cmb_BitParada As System.Windows.Forms.ComboBox
+	Public WithEvents cmb_BitDados As System.Windows.Forms.ComboBox
+	Public WithEvents cmb_Paridade As System.Windows.Forms.ComboBox
+	Public WithEvents cmb_Velocidade As System.Windows.Forms.ComboBox
+	Public WithEvents Opt_PortaSerial As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_PortaParalela As System.Windows.Forms.RadioButton
+	Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+	Public WithEvents txt_TimeoutTX As System.Windows.Forms.TextBox
+	Public WithEvents txt_TimeoutRX As System.Windows.Forms.TextBox
+	Public WithEvents bt_ConfiguraTimeoutRXTX As System.Windows.Forms.Button
+	Public WithEvents Label8 As System.Windows.Forms.Label
+	Public WithEvents Label7 As System.Windows.Forms.Label
+	Public WithEvents Frame6 As System.Windows.Forms.GroupBox
+	Public WithEvents Chk_TodosAtributos As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_Condensado As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_Expandido As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_Sublinhado As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_Italico As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_Negrito As System.Windows.Forms.CheckBox
+	Public WithEvents Frame11 As System.Windows.Forms.GroupBox
+	Public WithEvents Opt_ImprimirDeArquivo As System.Windows.Forms.RadioButton
+	Public WithEvents Edit_QRCode_Larg As System.Windows.Forms.TextBox
+	Public WithEvents cmb_ECC_Escolhido As System.Windows.Forms.ComboBox
+	Public WithEvents Label11 As System.Windows.Forms.Label
+	Public WithEvents Label4 As System.Windows.Forms.Label
+	Public WithEvents Label2 As System.Windows.Forms.Label
+	Public WithEvents Frame9 As System.Windows.Forms.GroupBox
+	Public WithEvents Opt_CodBarrasQRCode As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_CodigoDeBarras As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_CodBarrasCode128 As System.Windows.Forms.RadioButton
+	Public WithEvents Chk_CodAbaixo As System.Windows.Forms.CheckBox
+	Public WithEvents Chk_CodAcima As System.Windows.Forms.CheckBox
+	Public WithEvents Opt_CodBarrasEAN13 As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_CodBarrasEAN8 As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_CodBarrasCode39 As System.Windows.Forms.RadioButton
+	Public WithEvents Opt_CodBarras2de5 As System.Windows.Forms.RadioButton
+	Public WithEvents Frame8 As System.Windows.Forms.GroupBox
+#End Region 
+End Class
