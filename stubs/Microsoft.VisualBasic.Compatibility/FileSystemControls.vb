@@ -1,0 +1,92 @@
+' Stand-in for the VB6 compatibility library (Microsoft.VisualBasic.Compatibility), which is not to be
+' had here: the drive, folder and file lists of the form's "Arquivo" frame.
+Imports System.IO
+Imports System.Windows.Forms
+
+' The machine's drives (on Linux the root "/"); Drive is the chosen one.
+Public Class DriveListBox
+    Inherits ComboBox
+
+    Public Sub New()
+        DropDownStyle = ComboBoxStyle.DropDownList
+        Items.AddRange(Directory.GetLogicalDrives())
+        SelectedIndex = 0
+    End Sub
+
+    Public Property Drive As String
+        Get
+            Return CStr(SelectedItem)
+        End Get
+        Set(ByVal value As String)
+            SelectedIndex = Items.IndexOf(value)
+        End Set
+    End Property
+
+End Class
+
+' The subfolders of Path; a double-click on one opens it. Every change of Path raises Change.
+Public Class DirListBox
+    Inherits ListBox
+
+    Private _Path As String
+
+    Public Event Change As EventHandler
+
+    Public Sub New()
+        Sorted = True
+        Path = Directory.GetCurrentDirectory()
+    End Sub
+
+    Public Property Path As String
+        Get
+            Return _Path
+        End Get
+        Set(ByVal value As String)
+            _Path = IO.Path.GetFullPath(value)
+            Items.Clear()
+            For Each Pasta As String In Directory.GetDirectories(_Path)
+                Items.Add(IO.Path.GetFileName(Pasta))
+            Next
+            RaiseEvent Change(Me, EventArgs.Empty)
+        End Set
+    End Property
+
+    Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
+        MyBase.OnDoubleClick(e)
+        If SelectedIndex >= 0 Then Path = IO.Path.Combine(_Path, CStr(SelectedItem))
+    End Sub
+
+End Class
+
+' The files of Path; FileName is the chosen one, "" when none.
+Public Class FileListBox
+    Inherits ListBox
+
+    Private _Path As String
+
+    Public Sub New()
+        Sorted = True
+        Path = Directory.GetCurrentDirectory()
+    End Sub
+
+    Public Property Path As String
+        Get
+            Return _Path
+        End Get
+        Set(ByVal value As String)
+            _Path = IO.Path.GetFullPath(value)
+            Items.Clear()
+            For Each Arquivo As String In Directory.GetFiles(_Path)
+                Items.Add(IO.Path.GetFileName(Arquivo))
+            Next
+        End Set
+    End Property
+
+    Public ReadOnly Property FileName As String
+        Get
+            If SelectedIndex < 0 Then Return ""
+            Return CStr(SelectedItem)
+        End Get
+    End Property
+
+End Class
