@@ -3,14 +3,13 @@
 Imports System.IO
 Imports System.Windows.Forms
 
-' The machine's drives (on Linux the root "/"); Drive is the chosen one.
+' The machine's drives (on Linux the root "/"); Drive is the chosen one, none at first.
 Public Class DriveListBox
     Inherits ComboBox
 
     Public Sub New()
         DropDownStyle = ComboBoxStyle.DropDownList
         Items.AddRange(Directory.GetLogicalDrives())
-        SelectedIndex = 0
     End Sub
 
     Public Property Drive As String
