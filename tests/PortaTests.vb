@@ -185,16 +185,20 @@ Public Class PortaTests
     Public Sub ComAPortaFechadaOsBotoesSoAvisam()
         Using B As New Bancada()
             B.Form.bt_FecharPorta.PerformClick()
-            For Each Botao In {B.Form.bt_ConfiguraTimeoutRXTX, B.Form.bt_AtivarLOG}
-                B.Form.TXT_Mensagem.Text = ""
+            Dim F = B.Form
+            For Each Botao In {F.bt_ConfiguraTimeoutRXTX, F.bt_AtivarLOG, F.bt_SolicitaStatusPapel, F.bt_SolicitaStatusGenerico,
+                               F.bt_VerificaStatus, F.bt_TratamentoCompleto, F.bt_PreparaImpressao, F.bt_ImprimeCupom,
+                               F.bt_AguardaImpressao, F.bt_AcionaGuilhotina, F.bt_AbreGaveta}
+                F.TXT_Mensagem.Text = ""
                 Botao.PerformClick()
                 Assert.Equal("A Porta de Comunicação está fechada. Verifique.", B.Mensagem())
             Next
-            B.Form.bt_StatusDoDispositivo.PerformClick()
+            F.bt_StatusDoDispositivo.PerformClick()
             Assert.Equal("A Porta de comunicação está fechada. Verifique.", B.Mensagem())
-            Assert.Equal("", B.Form.lbl_StatusDoDispositivo.Text)
-            Assert.True(B.Form.bt_AtivarLOG.Enabled)
+            Assert.Equal("", F.lbl_StatusDoDispositivo.Text)
+            Assert.True(F.bt_AtivarLOG.Enabled)
             Assert.Empty(B.Mensagens)
+            Assert.Empty(B.Papel())
         End Using
     End Sub
 

@@ -1,14 +1,6 @@
 ' Issue 4: the paper, generic and full status jobs, with the printer stand-in answering the chosen bytes.
 Public Class StatusTests
 
-    ' The printer answers at once: a short RX timeout keeps the waits of the status jobs short.
-    Private Shared Function BancadaComStatus(ByVal Status As String) As Bancada
-        Dim B As New Bancada(Status)
-        B.Form.txt_TimeoutRX.Text = "200"
-        B.Form.bt_ConfiguraTimeoutRXTX.PerformClick()
-        Return B
-    End Function
-
     Private Shared Function CaixasPapel(ByVal F As frm_Principal) As CheckBox()
         Return {F.chk_StatusPoucoPapel, F.chk_StatusFimPapel, F.chk_CabecaLevantada, F.chk_TemperaturaAcima,
                 F.chk_TensaoVH, F.chk_StatusPapelSempre1, F.chk_StatusPapelSempre0}
@@ -32,7 +24,7 @@ Public Class StatusTests
     <InlineData(&H21, &H1, True)>
     <InlineData(&H3E, &H1E, False)>
     Public Sub StatusDoPapel(ByVal Valor As Integer, ByVal Negrito As Integer, ByVal Sucesso As Boolean)
-        Using B = BancadaComStatus(Valor.ToString())
+        Using B = Bancada.ComRXCurto(Valor.ToString())
             B.Form.bt_SolicitaStatusPapel.PerformClick()
             Assert.Equal(Valor.ToString(), B.Form.lbl_StatusTipoPapel.Text)
             ConfereCaixas(CaixasPapel(B.Form), Valor, Negrito)
@@ -47,7 +39,7 @@ Public Class StatusTests
     <InlineData(&H4E, &H2, True)>
     <InlineData(&H51, &H11, False)>
     Public Sub StatusGenerico(ByVal Valor As Integer, ByVal Negrito As Integer, ByVal Sucesso As Boolean)
-        Using B = BancadaComStatus(Valor.ToString())
+        Using B = Bancada.ComRXCurto(Valor.ToString())
             B.Form.bt_SolicitaStatusGenerico.PerformClick()
             Assert.Equal(Valor.ToString(), B.Form.lbl_StatusTipoGenerico.Text)
             ConfereCaixas(CaixasGenerico(B.Form), Valor, Negrito)
@@ -61,7 +53,7 @@ Public Class StatusTests
     <InlineData("0x20 0x40", True)>
     <InlineData("0x20 0x41", False)>
     Public Sub VerificaTodosOsStatus(ByVal Status As String, ByVal Sucesso As Boolean)
-        Using B = BancadaComStatus(Status)
+        Using B = Bancada.ComRXCurto(Status)
             B.Form.bt_VerificaStatus.PerformClick()
             Assert.Equal("32", B.Form.lbl_StatusTipoPapel.Text)
             Assert.Equal(If(Sucesso, "64", "65"), B.Form.lbl_StatusTipoGenerico.Text)
@@ -73,7 +65,7 @@ Public Class StatusTests
 
     <Fact>
     Public Sub UmByteDoOutroTipoEhMostradoEAEsperaContinua()
-        Using B = BancadaComStatus("0x40 0x20")
+        Using B = Bancada.ComRXCurto("0x40 0x20")
             B.Form.bt_SolicitaStatusPapel.PerformClick()
             Assert.Equal({"Chegou byte: [ 64] - Mas não é o esperado!"}, B.Mensagens)
             Assert.Equal("32", B.Form.lbl_StatusTipoPapel.Text)
@@ -82,7 +74,7 @@ Public Class StatusTests
 
     <Fact>
     Public Sub SemRespostaEm5SegundosEhErro()
-        Using B = BancadaComStatus("")
+        Using B = Bancada.ComRXCurto("")
             B.Sinal("STOP")
             B.Form.bt_SolicitaStatusPapel.PerformClick()
             B.Sinal("CONT")
