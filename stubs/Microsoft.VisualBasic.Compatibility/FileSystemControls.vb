@@ -41,11 +41,7 @@ Public Class DirListBox
             Return _Path
         End Get
         Set(ByVal value As String)
-            _Path = IO.Path.GetFullPath(value)
-            Items.Clear()
-            For Each Pasta As String In Directory.GetDirectories(_Path)
-                Items.Add(IO.Path.GetFileName(Pasta))
-            Next
+            _Path = Listas.Preencher(Me, value, AddressOf Directory.GetDirectories)
             RaiseEvent Change(Me, EventArgs.Empty)
         End Set
     End Property
@@ -73,11 +69,7 @@ Public Class FileListBox
             Return _Path
         End Get
         Set(ByVal value As String)
-            _Path = IO.Path.GetFullPath(value)
-            Items.Clear()
-            For Each Arquivo As String In Directory.GetFiles(_Path)
-                Items.Add(IO.Path.GetFileName(Arquivo))
-            Next
+            _Path = Listas.Preencher(Me, value, AddressOf Directory.GetFiles)
         End Set
     End Property
 
@@ -89,3 +81,17 @@ Public Class FileListBox
     End Property
 
 End Class
+
+Friend Module Listas
+
+    ' Fills Lista with the names of what Busca finds in Pasta; gives Pasta's full path.
+    Friend Function Preencher(ByVal Lista As ListBox, ByVal Pasta As String, ByVal Busca As Func(Of String, String())) As String
+        Dim Completo = Path.GetFullPath(Pasta)
+        Lista.Items.Clear()
+        For Each Entrada As String In Busca(Completo)
+            Lista.Items.Add(Path.GetFileName(Entrada))
+        Next
+        Return Completo
+    End Function
+
+End Module
