@@ -72,7 +72,7 @@ Public Class ComandosTests
         Using B As New Bancada()
             B.Form.bt_Sair.PerformClick()
             Assert.True(B.Form.IsDisposed)
-            Assert.NotEqual(0, MEGENCOM32_PreparaImpressao("USB000"))
+            Assert.False(Bancada.PortaAberta("USB000"))
         End Using
     End Sub
 

@@ -10,10 +10,6 @@ Public Class PortaTests
         Return Saida
     End Function
 
-    Private Shared Function PortaAberta(ByVal Porta As String) As Boolean
-        Return MEGENCOM32_PreparaImpressao(Porta) = 0
-    End Function
-
     ' A pty keeps 8 data bits and no parity whatever is asked: those two can't be seen on it.
     <Theory>
     <InlineData(0, 0, 0, 0, 0, 0, "COM1", "9600 -cstopb -crtscts -ixon")>
@@ -34,7 +30,7 @@ Public Class PortaTests
             B.Form.bt_AbrirPorta.PerformClick()
 
             Assert.Equal("A Porta de comunicação [" & Nome & "] está aberta.", B.Mensagem())
-            Assert.True(PortaAberta(Nome))
+            Assert.True(Bancada.PortaAberta(Nome))
             Assert.False(B.Form.cmb_Velocidade.Enabled)
             Assert.False(B.Form.bt_AbrirPorta.Enabled)
             Assert.True(B.Form.bt_FecharPorta.Enabled)
@@ -54,7 +50,7 @@ Public Class PortaTests
             B.Form.bt_AbrirPorta.PerformClick()
 
             Assert.Equal("A Porta de comunicação [LPT2] está aberta.", B.Mensagem())
-            Assert.True(PortaAberta("LPT2"))
+            Assert.True(Bancada.PortaAberta("LPT2"))
             Assert.False(B.Form.cmb_PortaParalela.Enabled)
         End Using
     End Sub
@@ -79,22 +75,22 @@ Public Class PortaTests
         Using B As New Bancada()
             B.Form.bt_FecharPorta.PerformClick()
             Assert.Equal("A Porta de comunicação [USB000] está fechada.", B.Mensagem())
-            Assert.False(PortaAberta("USB000"))
+            Assert.False(Bancada.PortaAberta("USB000"))
             Assert.True(B.Form.bt_AbrirPorta.Enabled)
             Assert.False(B.Form.bt_FecharPorta.Enabled)
 
             B.Form.bt_AbrirPorta.PerformClick()
             Assert.Equal("A Porta de comunicação [USB000] está aberta.", B.Mensagem())
-            Assert.True(PortaAberta("USB000"))
+            Assert.True(Bancada.PortaAberta("USB000"))
         End Using
     End Sub
 
     <Fact>
     Public Sub FecharAJanelaFechaAPorta()
         Using B As New Bancada()
-            Assert.True(PortaAberta("USB000"))
+            Assert.True(Bancada.PortaAberta("USB000"))
             B.Form.Close()
-            Assert.False(PortaAberta("USB000"))
+            Assert.False(Bancada.PortaAberta("USB000"))
         End Using
     End Sub
 
