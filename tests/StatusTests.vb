@@ -63,6 +63,21 @@ Public Class StatusTests
         End Using
     End Sub
 
+    ' Issue 9: a print cut at its first NUL ends in NUL bytes, and the printer doesn't take it for a request.
+    <Fact>
+    Public Sub VerificaTodosOsStatusDepoisDeUmQRCode()
+        Using B = Bancada.ComRXCurto("0x20 0x40")
+            B.Form.Opt_CodBarrasQRCode.Checked = True
+            B.Form.bt_ImprimeCupom.PerformClick()
+            B.Papel(54)
+            B.Form.bt_VerificaStatus.PerformClick()
+            Assert.Equal("32", B.Form.lbl_StatusTipoPapel.Text)
+            Assert.Equal("64", B.Form.lbl_StatusTipoGenerico.Text)
+            Assert.Equal("Sucesso na solicitação e recepção da resposta do Status.", B.Mensagem())
+            Assert.Empty(B.Mensagens)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub UmByteDoOutroTipoEhMostradoEAEsperaContinua()
         Using B = Bancada.ComRXCurto("0x40 0x20")

@@ -2,9 +2,10 @@
  * Stand-in for the receipt printer (a device, not rebuilt here): printer LINK PAPER [STATUS...]
  * Opens a pseudo-terminal in raw mode, links its other end at LINK (the path that MEGENCOM32_USB000 or
  * MEGENCOM32_COM1 then names) and appends every byte it receives to the file PAPER. A status request
- * reaches it as a block of NUL bytes: it answers each such block with all the STATUS bytes (hex or
- * decimal; default 0x20 0x40), starting each time one further along the list than the time before.
- * It answers nothing else, and runs until it is ended.
+ * (the code's status commands are empty) reaches it as a read made only of NUL bytes: it answers each
+ * such read with all the STATUS bytes (hex or decimal; default 0x20 0x40), starting each time one
+ * further along the list than the time before. A print that holds NULs is no request. It answers
+ * nothing else, and runs until it is ended.
  */
 #define _GNU_SOURCE
 #include <fcntl.h>
@@ -55,12 +56,11 @@ int main(int argc, char **argv)
         ssize_t n = read(mestre, buf, sizeof buf);
         if (n <= 0) continue;
         if (write(papel, buf, n) != n) perror("papel");
-        for (ssize_t i = 0; i < n; i++) {
-            if (buf[i] != 0 || (i > 0 && buf[i - 1] == 0)) continue;
-            /* the first NUL of a block */
-            for (int k = 0; k < n_status; k++)
-                if (write(mestre, &status[(proximo + k) % n_status], 1) != 1) perror("status");
-            proximo = (proximo + 1) % n_status;
-        }
+        ssize_t i = 0;
+        while (i < n && buf[i] == 0) i++;
+        if (i < n) continue;
+        for (int k = 0; k < n_status; k++)
+            if (write(mestre, &status[(proximo + k) % n_status], 1) != 1) perror("status");
+        proximo = (proximo + 1) % n_status;
     }
 }
