@@ -226,6 +226,8 @@ Partial Friend Class frm_Principal
             nBytesEnviados)
             If iRet <> 0 Then
                 Exit While
+            ElseIf nBytesEnviados = 0 Then
+                Tentativas = Tentativas + 1
             Else
                 '
                 'Ok, sem erro.
@@ -240,7 +242,7 @@ Partial Friend Class frm_Principal
             AguardarMilisegundos(AguardarQtosMs)
         End While
 
-        If iRet <> 0 Then
+        If iRet <> 0 Or TamGravado < TamBuffer Then
             MsgBox("EscreverNaPorta() - Enviados: [" + Str(TamBuffer - TamGravado) + "] - TamEscrito: [" + Str(nBytesEnviados) + "] - Retorno: [" + Str(iRet) + "]")
             EscreverNaPorta = False
         Else

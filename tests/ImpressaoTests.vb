@@ -22,6 +22,25 @@ Public Class ImpressaoTests
         End Using
     End Sub
 
+    ' The printer takes nothing more: five writes that send nothing end the print as a failure, before
+    ' the printer goes on by itself.
+    <Fact>
+    Public Sub ImpressoraParadaEncerraAEscritaComFalha()
+        Using B As New Bancada()
+            B.Form.txt_TimeoutTX.Text = "100"
+            B.Form.bt_ConfiguraTimeoutRXTX.PerformClick()
+            B.Form.Opt_CupomSimples.Checked = True
+            B.Form.Edit_NLinhas.Text = "3000"
+            B.Sinal("STOP")
+            Using Retoma As New Threading.Timer(Sub(Estado) B.Sinal("CONT"), Nothing, 8000, Threading.Timeout.Infinite)
+                B.Form.bt_ImprimeCupom.PerformClick()
+            End Using
+            B.Sinal("CONT")
+            Assert.StartsWith("EscreverNaPorta()", Assert.Single(B.Mensagens))
+            Assert.Equal("Ocorreu algum erro durante a impressão do cupom. Verifique.", B.Mensagem())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CupomComAtributosEscolhidos()
         Using B As New Bancada()

@@ -128,7 +128,7 @@ int MEGENCOM32_AbrirDispositivo(const char *sPort, int lBaudrate, unsigned char 
     if (!p || strlen(sPort) >= sizeof p->nome) ret = EMFILE;
     else {
         caminho_da_porta(sPort, caminho, sizeof caminho);
-        int fd = open(caminho, O_RDWR | O_NOCTTY);
+        int fd = open(caminho, O_RDWR | O_NOCTTY | O_NONBLOCK); /* a write waits only within the TX timeout */
         if (fd < 0) ret = errno;
         else if ((ret = configura_serial(fd, camada_da_porta(sPort) == 1, lBaudrate, bParidade, lNumBits,
                                          lNumStopbits, lCtrlFluxo)) != 0)
@@ -194,7 +194,7 @@ int MEGENCOM32_EscrevernoDispositivo(const char *sPort, char *sBuffer, int lNumB
     while (!ret && escritos < lNumBytes) {
         long resta = fim - agora_ms();
         struct pollfd pf = {p->fd, POLLOUT, 0};
-        if (resta <= 0 || poll(&pf, 1, (int)resta) == 0) { if (!escritos) ret = ETIMEDOUT; break; }
+        if (resta <= 0 || poll(&pf, 1, (int)resta) == 0) break; /* a timeout: what was written */
         ssize_t w = write(p->fd, dados + escritos, lNumBytes - escritos);
         if (w < 0 && errno != EAGAIN && errno != EINTR) ret = errno;
         else if (w > 0) escritos += w;
