@@ -235,12 +235,12 @@ Partial Friend Class frm_Principal
 			LCmdQRcode_Larg = LCmdQRCode_ECC + 5
 			
 			'Comando Qrcode_Largura
-			If Edit_QRCode_Larg.Text > 19 Then
+			If Val(Edit_QRCode_Larg.Text) < 1 Or Val(Edit_QRCode_Larg.Text) > 19 Then
 				TXT_Impressao.Text = "Largura máx: 19 (bobinas de 76/80/57mm). Para boa impressão e leitura, sugere-se largura 2 ou 3."
 				
 				GoTo FimTeste
 			Else
-				QRCode_Larg = CByte(Edit_QRCode_Larg.Text)
+				QRCode_Larg = CByte(Val(Edit_QRCode_Larg.Text))
 			End If
 			CMDQrcode_Largura = C & Chr(3) & vbNullChar & "1C" & Chr(QRCode_Larg)
 			LCmdQRCode_Bufferzip = LCmdQRCode_ECC + 5
@@ -265,7 +265,7 @@ Partial Friend Class frm_Principal
 			
 			' A count of zero or less adds no lines, so an empty string with a length of 0 is
 			' sent.
-			For I = 1 To CInt(Edit_NLinhas.Text)
+			For I = 1 To Val(Edit_NLinhas.Text)
 				
 				cmdTextoImpressao = cmdTextoImpressao & "Linha " & I & vbLf
 				

@@ -11,13 +11,16 @@ Public Class ImpressaoTests
         Assert.Equal(Cheio, Papel)
     End Sub
 
-    <Fact>
-    Public Sub CupomSimples()
+    ' An empty count is no line, as a count of zero.
+    <Theory>
+    <InlineData("3", "Linha 1" & vbLf & "Linha 2" & vbLf & "Linha 3" & vbLf)>
+    <InlineData("", "")>
+    Public Sub CupomSimples(ByVal NLinhas As String, ByVal Esperado As String)
         Using B As New Bancada()
             B.Form.Opt_CupomSimples.Checked = True
-            B.Form.Edit_NLinhas.Text = "3"
+            B.Form.Edit_NLinhas.Text = NLinhas
             B.Form.bt_ImprimeCupom.PerformClick()
-            Assert.Equal(Bancada.Bytes("Linha 1" & vbLf & "Linha 2" & vbLf & "Linha 3" & vbLf), B.Papel(24))
+            Assert.Equal(Bancada.Bytes(Esperado), B.Papel(Esperado.Length))
             Assert.Equal("Sucesso na impressão do cupom.", B.Mensagem())
         End Using
     End Sub
@@ -123,11 +126,14 @@ Public Class ImpressaoTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub QRCodeLargoDemaisNaoEnviaNada()
+    <Theory>
+    <InlineData("20")>
+    <InlineData("")>
+    <InlineData("0")>
+    Public Sub QRCodeDeLarguraInvalidaNaoEnviaNada(ByVal Largura As String)
         Using B As New Bancada()
             B.Form.Opt_CodBarrasQRCode.Checked = True
-            B.Form.Edit_QRCode_Larg.Text = "20"
+            B.Form.Edit_QRCode_Larg.Text = Largura
             B.Form.bt_ImprimeCupom.PerformClick()
             Assert.StartsWith("Largura máx: 19", B.Form.TXT_Impressao.Text)
             Assert.Empty(B.Papel())
