@@ -337,17 +337,20 @@ FimTeste:
 			
 			' File number 1 is fixed, so nothing else may hold file number 1 open while this runs.
 			FileOpen(1, NomeArq, OpenMode.Binary, OpenAccess.Read, OpenShare.LockRead)
-			
-			totalfile = LOF(1)
-			
-			' The whole file is read into memory and sent in a single write.
-			A = InputString(1, totalfile)
-			
-			If Not EscreverNaPorta(A, totalfile, 20) Then
-				ImprimeDeArquivo = False
-			End If
-			
-			FileClose(1)
+			Try
+				
+				totalfile = LOF(1)
+				
+				' The whole file is read into memory and sent in a single write.
+				A = InputString(1, totalfile)
+				
+				If Not EscreverNaPorta(A, totalfile, 20) Then
+					ImprimeDeArquivo = False
+				End If
+				
+			Finally
+				FileClose(1)
+			End Try
 			
 		Else
 			' Inicializa
@@ -356,35 +359,38 @@ FimTeste:
 			' Open File for read
 			NomeArq = FileListBox.Path & "\" & FileListBox.FileName
 			FileOpen(1, NomeArq, OpenMode.Binary, OpenAccess.Read, OpenShare.LockRead)
-			
-			totaldiff = 0
-			Do
-				' read 3K file block
-				A = InputString(1, 3 * 1024)
-				' read till current file pointer
-				nBytesRead = Loc(1)
-				' The write size is how far the file position advanced since the previous block,
-				' not the 3 KB requested.
-				nBytesWrite = nBytesRead - totaldiff
+			Try
 				
-				' A failed write stops the loop and returns False. The file is still closed below.
-				If Not EscreverNaPorta(A, nBytesWrite, 20) Then
+				totaldiff = 0
+				Do
+					' read 3K file block, or what is left of the file: reading past its end is an error
+					A = InputString(1, Math.Min(3 * 1024, LOF(1) - Loc(1)))
+					' read till current file pointer
+					nBytesRead = Loc(1)
+					' The write size is how far the file position advanced since the previous block,
+					' not the 3 KB requested.
+					nBytesWrite = nBytesRead - totaldiff
 					
-					ImprimeDeArquivo = False
-					Exit Do
+					' A failed write stops the loop and returns False. The file is still closed below.
+					If Not EscreverNaPorta(A, nBytesWrite, 20) Then
+						
+						ImprimeDeArquivo = False
+						Exit Do
+						
+					End If
 					
-				End If
+					totaldiff = nBytesRead
+					
+					' End of file is checked after the write, so the last block read is always sent.
+					If EOF(1) = True Then
+						Exit Do
+					End If
+					
+				Loop
 				
-				totaldiff = nBytesRead
-				
-				' End of file is checked after the write, so the last block read is always sent.
-				If EOF(1) = True Then
-					Exit Do
-				End If
-				
-			Loop
-			
-			FileClose(1)
+			Finally
+				FileClose(1)
+			End Try
 			
 		End If
 		
