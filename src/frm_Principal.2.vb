@@ -197,7 +197,7 @@ Partial Friend Class frm_Principal
         Dim iRet As Integer
         Dim nBytesEnviados As Integer
         Dim TamGravado As Integer
-        Dim Indice As Short
+        Dim Indice As Integer
         Dim Tentativas As Short
         EscreverNaPorta = True
         '   Não há o que enviar?
@@ -320,7 +320,7 @@ Partial Friend Class frm_Principal
 
     ' Esta função tem objetivo de configurar o TimeOut das funções da MegenCom, que envolve "transmissão" e "recepção".
     Private Function ConfigurarTimeoutRXTX(ByVal TimeoutRX As Object, _
-                                           ByRef TimeoutTX As Short) As Boolean
+                                           ByRef TimeoutTX As Integer) As Boolean
         Dim iRet As Integer
         ConfigurarTimeoutRXTX = True
 

@@ -110,7 +110,9 @@ Public Class PortaTests
             Dim Curto = TempoDeLeitura()
 
             B.Form.txt_TimeoutRX.Text = "800"
+            B.Form.txt_TimeoutTX.Text = "40000"
             B.Form.bt_ConfiguraTimeoutRXTX.PerformClick()
+            Assert.Equal("Sucesso ao configurar TimeOut de RX e TX.", B.Mensagem())
             Dim Longo = TempoDeLeitura()
             Assert.InRange(Longo / Curto, 3.0, 5.0)
         End Using
