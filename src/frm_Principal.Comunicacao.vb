@@ -8,7 +8,6 @@ Partial Friend Class frm_Principal
 
     Private Sub InitVariavelCmd()
 
-        '################################################################ALTERADO##########################################
         CmdStatusTipoPapel = ""
         CmdStatusTipoGenerico = ""
 
@@ -408,7 +407,6 @@ Partial Friend Class frm_Principal
         'chk_OnLine conforme necessário.
         '
         '
-        '################################################################NOVIDADE!###############################################################
         lbl_StatusDoDispositivo.Text = ""
         btStatus = 255
         chk_OnLine.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -492,7 +490,6 @@ Partial Friend Class frm_Principal
         'Envia o comando de STATUS para a impressora
         'procurando tratar o byte retornado abaixo.
         '
-        '################################################################NOVIDADE!###############################################################
         Dim strComando As String
         EscreverByteStatus = False
         If Tipo = 1 Then
@@ -524,8 +521,6 @@ Partial Friend Class frm_Principal
         Dim TotalBytesLidos As Integer
         Dim StrStatus As String
         Dim TimeInicio As Integer
-        '
-        '################################################################NOVIDADE!###############################################################
         '
         'Aguarda a impressora:
         '
