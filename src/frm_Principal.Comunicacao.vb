@@ -163,8 +163,8 @@ Partial Friend Class frm_Principal
             'loop para construir o que é desejado!
             '
             TamBufferGarantia = NumBytesLer - TamLido
-            If TamBufferGarantia > 10 Then
-                TamBufferGarantia = 10
+            If TamBufferGarantia > TamBlocosLeituraPorta Then
+                TamBufferGarantia = TamBlocosLeituraPorta
             End If
             sBufferGarantia = New String(ControlChars.NullChar, TamBufferGarantia)
             '   Efetua-se a leitura da porta
@@ -209,7 +209,7 @@ Partial Friend Class frm_Principal
         Indice = 1
         Tentativas = 0
 
-        While ((TamBuffer - TamGravado > 0) And (Tentativas < 5))
+        While ((TamBuffer - TamGravado > 0) And (Tentativas < NumTentativasEscrita))
             '
             'Ajusta-se o indice conforme a quantidade de informações que foram
             'gravadas em uma única passagem pela DLL, de forma que possamos
@@ -435,13 +435,13 @@ Partial Friend Class frm_Principal
             '
             If (Opt_PortaSerial.Checked Or Opt_PortaUSB.Checked) Then
 
-                If ((btStatus And 128) <> 0) Then
+                If ((btStatus And MASK_BIT7) <> 0) Then
                     chk_Busy.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_Busy.CheckState = System.Windows.Forms.CheckState.Unchecked
                 End If
 
-                If (btStatus And 16) = 0 Then
+                If (btStatus And MASK_BIT4) = 0 Then
                     chk_OnLine.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_OnLine.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -449,25 +449,25 @@ Partial Friend Class frm_Principal
 
             ElseIf Opt_PortaParalela.Checked = True Then
 
-                If ((btStatus And 16) <> 0) Then
+                If ((btStatus And MASK_BIT4) <> 0) Then
                     chk_OnLine.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_OnLine.CheckState = System.Windows.Forms.CheckState.Unchecked
                 End If
 
-                If (btStatus And 8) = 0 Then
+                If (btStatus And MASK_BIT3) = 0 Then
                     chk_ComErro.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_ComErro.CheckState = System.Windows.Forms.CheckState.Unchecked
                 End If
 
-                If ((btStatus And 128) <> 0) Then
+                If ((btStatus And MASK_BIT7) <> 0) Then
                     chk_Busy.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_Busy.CheckState = System.Windows.Forms.CheckState.Unchecked
                 End If
 
-                If ((btStatus And 32) <> 0) Then
+                If ((btStatus And MASK_BIT5) <> 0) Then
                     chk_SemPapel.CheckState = System.Windows.Forms.CheckState.Checked
                 Else
                     chk_SemPapel.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -492,9 +492,9 @@ Partial Friend Class frm_Principal
         '
         Dim strComando As String
         EscreverByteStatus = False
-        If Tipo = 1 Then
+        If Tipo = StatusTipoPapel Then
             strComando = CmdStatusTipoPapel
-        ElseIf Tipo = 2 Then
+        ElseIf Tipo = StatusTipoGenerico Then
             strComando = CmdStatusTipoGenerico
         Else
             Exit Function
@@ -504,8 +504,8 @@ Partial Friend Class frm_Principal
         'do dispositivo.
         '
         If EscreverNaPorta(strComando, _
-                           3, _
-                           20) = False Then
+                           TamCmdStatus, _
+                           AguardarQtosMs) = False Then
             Exit Function
         Else
             EscreverByteStatus = True
@@ -543,15 +543,15 @@ Partial Friend Class frm_Principal
             '
             If TotalBytesLidos > 0 Then
                 bByte = Asc(Mid(StrStatus, 1))
-                If Tipo = 1 Then
-                    If ((bByte And 32) = 32) And _
-                        ((bByte And 64) = 0) Then
+                If Tipo = StatusTipoPapel Then
+                    If ((bByte And MASK_BIT5) = MASK_BIT5) And _
+                        ((bByte And MASK_BIT6) = 0) Then
                         AguardaByteStatus = True
                         Exit Function
                     End If
-                ElseIf Tipo = 2 Then
-                    If ((bByte And 32) = 0) And _
-                     ((bByte And 64) = 64) Then
+                ElseIf Tipo = StatusTipoGenerico Then
+                    If ((bByte And MASK_BIT5) = 0) And _
+                     ((bByte And MASK_BIT6) = MASK_BIT6) Then
                         AguardaByteStatus = True
                         Exit Function
                     End If
@@ -594,20 +594,20 @@ Partial Friend Class frm_Principal
         Recebe_StatusTipoPapel = True
         lbl_StatusTipoPapel.Text = ""
 
-        If AguardaByteStatus(1, _
+        If AguardaByteStatus(StatusTipoPapel, _
                              5000, _
                              bByte) = False Then
             MsgBox("FALHA: Função: [Recebe_StatusTipoPapel()] - 0 (zero) bytes lidos.")
             Recebe_StatusTipoPapel = False
         Else
             lbl_StatusTipoPapel.Text = CStr(bByte)
-            If (bByte And 1) = 1 Then chk_StatusPoucoPapel.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 2) = 2 Then chk_StatusFimPapel.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 4) = 4 Then chk_CabecaLevantada.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 8) = 8 Then chk_TemperaturaAcima.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 16) = 16 Then chk_TensaoVH.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 32) = 32 Then chk_StatusPapelSempre1.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 64) = 64 Then chk_StatusPapelSempre0.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT0) = MASK_BIT0 Then chk_StatusPoucoPapel.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT1) = MASK_BIT1 Then chk_StatusFimPapel.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT2) = MASK_BIT2 Then chk_CabecaLevantada.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT3) = MASK_BIT3 Then chk_TemperaturaAcima.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT4) = MASK_BIT4 Then chk_TensaoVH.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT5) = MASK_BIT5 Then chk_StatusPapelSempre1.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT6) = MASK_BIT6 Then chk_StatusPapelSempre0.CheckState = System.Windows.Forms.CheckState.Checked
         End If
     End Function
     '
@@ -661,10 +661,10 @@ Partial Friend Class frm_Principal
         '
         '   Envia comando para o dispositivo
         '
-        If EscreverByteStatus(1) = False Then
+        If EscreverByteStatus(StatusTipoPapel) = False Then
             Exit Function
         End If
-        AguardarMilisegundos(500)
+        AguardarMilisegundos(MiliSegPrepararStatus)
         ' Aguarda Recebe e Trata o "STATUS"!
         If Recebe_StatusTipoPapel() = False Then
             Exit Function
@@ -710,20 +710,20 @@ Partial Friend Class frm_Principal
 
         Recebe_StatusTipoGenerico = True
         lbl_StatusTipoGenerico.Text = ""
-        If AguardaByteStatus(2, _
+        If AguardaByteStatus(StatusTipoGenerico, _
                              5000, _
                              bByte) = False Then
             MsgBox("FALHA: Função: [Recebe_StatusTipoGenerico()] - 0 (zero) bytes lidos.")
             Recebe_StatusTipoGenerico = False
         Else
             lbl_StatusTipoGenerico.Text = CStr(bByte)
-            If (bByte And 1) = 1 Then chk_TampaAberta.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 2) = 2 Then chk_SensorGaveta.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 4) = 4 Then chk_BufferRecepcaoCheio.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 8) = 8 Then chk_BufferRecepcaoVazio.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 16) = 16 Then chk_FalhaInterna.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 32) = 32 Then chk_StatusGenericoSempre0.CheckState = System.Windows.Forms.CheckState.Checked
-            If (bByte And 64) = 64 Then chk_StatusGenericoSempre1.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT0) = MASK_BIT0 Then chk_TampaAberta.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT1) = MASK_BIT1 Then chk_SensorGaveta.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT2) = MASK_BIT2 Then chk_BufferRecepcaoCheio.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT3) = MASK_BIT3 Then chk_BufferRecepcaoVazio.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT4) = MASK_BIT4 Then chk_FalhaInterna.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT5) = MASK_BIT5 Then chk_StatusGenericoSempre0.CheckState = System.Windows.Forms.CheckState.Checked
+            If (bByte And MASK_BIT6) = MASK_BIT6 Then chk_StatusGenericoSempre1.CheckState = System.Windows.Forms.CheckState.Checked
         End If
 
     End Function
@@ -774,10 +774,10 @@ Partial Friend Class frm_Principal
         '
         '   Envia comando para o dispositivo
         '
-        If EscreverByteStatus(2) = False Then
+        If EscreverByteStatus(StatusTipoGenerico) = False Then
             Exit Function
         End If
-        AguardarMilisegundos(500)
+        AguardarMilisegundos(MiliSegPrepararStatus)
         ' Aguarda Recebe e Trata o "STATUS"!
         If Recebe_StatusTipoGenerico() = False Then
             Exit Function

@@ -6,47 +6,47 @@ Partial Friend Class frm_Principal
     ' Conjunto de atributos de impressão para a DEMONSTRAÇÃO !!!!!!
     Private Sub EscolheAtributos()
 
-        If Chk_Negrito.CheckState = 1 Then
+        If Chk_Negrito.CheckState = System.Windows.Forms.CheckState.Checked Then
             TXT_Impressao.Font = VB6.FontChangeBold(TXT_Impressao.Font, True)
         Else
             TXT_Impressao.Font = VB6.FontChangeBold(TXT_Impressao.Font, False)
         End If
-        If Chk_Italico.CheckState = 1 Then
+        If Chk_Italico.CheckState = System.Windows.Forms.CheckState.Checked Then
             TXT_Impressao.Font = VB6.FontChangeItalic(TXT_Impressao.Font, True)
         Else
             TXT_Impressao.Font = VB6.FontChangeItalic(TXT_Impressao.Font, False)
         End If
-        If Chk_Sublinhado.CheckState = 1 Then
+        If Chk_Sublinhado.CheckState = System.Windows.Forms.CheckState.Checked Then
             TXT_Impressao.Font = VB6.FontChangeUnderline(TXT_Impressao.Font, True)
         Else
             TXT_Impressao.Font = VB6.FontChangeUnderline(TXT_Impressao.Font, False)
         End If
 
-        If Chk_Condensado.CheckState = 1 And Chk_Expandido.CheckState = 1 Then
+        If Chk_Condensado.CheckState = System.Windows.Forms.CheckState.Checked And Chk_Expandido.CheckState = System.Windows.Forms.CheckState.Checked Then
             TXT_Impressao.Font = VB6.FontChangeName(TXT_Impressao.Font, "Franklin Gothic Demi")
-        ElseIf Chk_Condensado.CheckState = 0 And Chk_Expandido.CheckState = 1 Then
+        ElseIf Chk_Condensado.CheckState = System.Windows.Forms.CheckState.Unchecked And Chk_Expandido.CheckState = System.Windows.Forms.CheckState.Checked Then
             TXT_Impressao.Font = VB6.FontChangeName(TXT_Impressao.Font, "Tahoma")
-        ElseIf Chk_Condensado.CheckState = 1 And Chk_Expandido.CheckState = 0 Then
+        ElseIf Chk_Condensado.CheckState = System.Windows.Forms.CheckState.Checked And Chk_Expandido.CheckState = System.Windows.Forms.CheckState.Unchecked Then
             TXT_Impressao.Font = VB6.FontChangeName(TXT_Impressao.Font, "Impact")
         Else
             TXT_Impressao.Font = VB6.FontChangeName(TXT_Impressao.Font, "MS Sans Serif")
         End If
 
-        If Chk_TodosAtributos.CheckState = 1 Then
+        If Chk_TodosAtributos.CheckState = System.Windows.Forms.CheckState.Checked Then
             Chk_Negrito.Enabled = False
-            Chk_Negrito.CheckState = 0
+            Chk_Negrito.CheckState = System.Windows.Forms.CheckState.Unchecked
 
             Chk_Italico.Enabled = False
-            Chk_Italico.CheckState = 0
+            Chk_Italico.CheckState = System.Windows.Forms.CheckState.Unchecked
 
             Chk_Sublinhado.Enabled = False
-            Chk_Sublinhado.CheckState = 0
+            Chk_Sublinhado.CheckState = System.Windows.Forms.CheckState.Unchecked
 
             Chk_Expandido.Enabled = False
-            Chk_Expandido.CheckState = 0
+            Chk_Expandido.CheckState = System.Windows.Forms.CheckState.Unchecked
 
             Chk_Condensado.Enabled = False
-            Chk_Condensado.CheckState = 0
+            Chk_Condensado.CheckState = System.Windows.Forms.CheckState.Unchecked
 
             TXT_Impressao.ReadOnly = True
             TXT_Impressao.Text = "DEMONSTRACAO DE ATRIBUTOS"

@@ -54,42 +54,39 @@ Partial Friend Class frm_Principal
 				' Segue os atributos enfatizado, expandido, condensado, sublinhado e italico e liga todos os atributos
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaNegrito & "Negrito (enfatizado)." & cmdDesativaNegrito & vbLf
 				
-				' The count is the on-command, the text, the off-command and the line feed. The
-				' literal sizes must match the lengths of the command strings: 2 + 21 + 2 + 1 = 26
-				' bytes here.
-				TamanhoComando = TamanhoComando + 2 + Len("Negrito (enfatizado).") + 2 + 1
+				' The count is the on-command, the text, the off-command and the line feed.
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaNegrito + Len("Negrito (enfatizado).") + Tam_cmdDesativaNegrito + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaExpandido & "Expandido." & cmdDesativaExpandido & vbLf
 				
-				TamanhoComando = TamanhoComando + 3 + Len("Expandido.") + 3 + 1
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaExpandido + Len("Expandido.") + Tam_cmdDesativaExpandido + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaCondensado & "Condensado." & cmdDesativaCondensado & vbLf
 				
-				TamanhoComando = TamanhoComando + 1 + Len("Condensado.") + 1 + 1
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaCondensado + Len("Condensado.") + Tam_cmdDesativaCondensado + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaSublinhado & "Sublinhado." & cmdDesativaSublinhado & vbLf
 				
-				TamanhoComando = TamanhoComando + 3 + Len("Sublinhado.") + 3 + 1
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaSublinhado + Len("Sublinhado.") + Tam_cmdDesativaSublinhado + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaItalico & "Italico." & cmdDesativaItalico & vbLf
 				
-				TamanhoComando = TamanhoComando + 2 + Len("Italico.") + 2 + 1
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaItalico + Len("Italico.") + Tam_cmdDesativaItalico + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaCondensado & cmdAtivaSublinhado & "Condensado & Sublinhado." & cmdDesativaTodosAtributos & vbLf
 				
-				' cmdDesativaTodosAtributos turns off both attributes and counts as 2 bytes, so
-				' this line is 1 + 3 + 24 + 2 + 1 = 31 bytes.
-				TamanhoComando = TamanhoComando + 1 + 3 + Len("Condensado & Sublinhado.") + 2 + 1
+				' cmdDesativaTodosAtributos turns off both attributes.
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaCondensado + Tam_cmdAtivaSublinhado + Len("Condensado & Sublinhado.") + Tam_cmdDesativaTodosAtributos + 1
 				
 				
 				cmdTextoImpressao = cmdTextoImpressao & cmdAtivaItalico & cmdAtivaExpandido & "Expandido &  Italico." & cmdDesativaTodosAtributos & vbLf
 				
-				TamanhoComando = TamanhoComando + 2 + 3 + Len("Expandido &  Italico.") + 2 + 1
+				TamanhoComando = TamanhoComando + Tam_cmdAtivaItalico + Tam_cmdAtivaExpandido + Len("Expandido &  Italico.") + Tam_cmdDesativaTodosAtributos + 1
 				
 				
 			Else
@@ -99,35 +96,35 @@ Partial Friend Class frm_Principal
 				If Chk_Negrito.CheckState = System.Windows.Forms.CheckState.Checked Then
 					
 					cmdTextoImpressao = cmdTextoImpressao & cmdAtivaNegrito
-					TamanhoComando = TamanhoComando + 2
+					TamanhoComando = TamanhoComando + Tam_cmdAtivaNegrito
 					
 				End If
 				
 				If Chk_Italico.CheckState = System.Windows.Forms.CheckState.Checked Then
 					
 					cmdTextoImpressao = cmdTextoImpressao & cmdAtivaItalico
-					TamanhoComando = TamanhoComando + 2
+					TamanhoComando = TamanhoComando + Tam_cmdAtivaItalico
 					
 				End If
 				
 				If Chk_Sublinhado.CheckState = System.Windows.Forms.CheckState.Checked Then
 					
 					cmdTextoImpressao = cmdTextoImpressao & cmdAtivaSublinhado
-					TamanhoComando = TamanhoComando + 3
+					TamanhoComando = TamanhoComando + Tam_cmdAtivaSublinhado
 					
 				End If
 				
 				If Chk_Expandido.CheckState = System.Windows.Forms.CheckState.Checked Then
 					
 					cmdTextoImpressao = cmdTextoImpressao & cmdAtivaExpandido
-					TamanhoComando = TamanhoComando + 3
+					TamanhoComando = TamanhoComando + Tam_cmdAtivaExpandido
 					
 				End If
 				
 				If Chk_Condensado.CheckState = System.Windows.Forms.CheckState.Checked Then
 					
 					cmdTextoImpressao = cmdTextoImpressao & cmdAtivaCondensado
-					TamanhoComando = TamanhoComando + 1
+					TamanhoComando = TamanhoComando + Tam_cmdAtivaCondensado
 					
 				End If
 				
@@ -137,7 +134,7 @@ Partial Friend Class frm_Principal
 			
 			cmdTextoImpressao = cmdTextoImpressao & TXT_Impressao.Text & cmdDesativaTodosAtributos & vbLf
 			
-			TamanhoComando = TamanhoComando + Len(TXT_Impressao.Text) + 2 + 1
+			TamanhoComando = TamanhoComando + Len(TXT_Impressao.Text) + Tam_cmdDesativaTodosAtributos + 1
 			
 			' The graphic block follows the text and is sent only in attribute mode.
 			n = vbLf
@@ -306,7 +303,7 @@ Partial Friend Class frm_Principal
 		
 		' Every other mode ends here. TamanhoComando must equal the byte length of
 		' cmdTextoImpressao.
-		If EscreverNaPorta(cmdTextoImpressao, TamanhoComando, 20) = False Then
+		If EscreverNaPorta(cmdTextoImpressao, TamanhoComando, AguardarQtosMs) = False Then
 			GoTo FimTeste
 		End If
 		
@@ -344,7 +341,7 @@ FimTeste:
 				' The whole file is read into memory and sent in a single write.
 				A = InputString(1, totalfile)
 				
-				If Not EscreverNaPorta(A, totalfile, 20) Then
+				If Not EscreverNaPorta(A, totalfile, AguardarQtosMs) Then
 					ImprimeDeArquivo = False
 				End If
 				
@@ -364,7 +361,7 @@ FimTeste:
 				totaldiff = 0
 				Do
 					' read 3K file block, or what is left of the file: reading past its end is an error
-					A = InputString(1, Math.Min(3 * 1024, LOF(1) - Loc(1)))
+					A = InputString(1, Math.Min(TamBlocosLeituraArq, LOF(1) - Loc(1)))
 					' read till current file pointer
 					nBytesRead = Loc(1)
 					' The write size is how far the file position advanced since the previous block,
@@ -372,7 +369,7 @@ FimTeste:
 					nBytesWrite = nBytesRead - totaldiff
 					
 					' A failed write stops the loop and returns False. The file is still closed below.
-					If Not EscreverNaPorta(A, nBytesWrite, 20) Then
+					If Not EscreverNaPorta(A, nBytesWrite, AguardarQtosMs) Then
 						
 						ImprimeDeArquivo = False
 						Exit Do
@@ -403,9 +400,8 @@ FimTeste:
 		ErroVerificado = False
 		
 		
-		' The 2 must equal the length of cmdCortePapel. ErroVerificado ends up True when the write
-		' succeeded.
-		If EscreverNaPorta(cmdCortePapel, 2, 20) = False Then
+		' ErroVerificado ends up True when the write succeeded.
+		If EscreverNaPorta(cmdCortePapel, Tam_cmdCortePapel, AguardarQtosMs) = False Then
 			
 			ErroVerificado = False
 			
@@ -427,9 +423,8 @@ FimTeste:
 		ErroVerificado = False
 		
 		
-		' The 5 must equal the length of cmdPulsoGaveta. The result is True when the write
-		' succeeded.
-		If EscreverNaPorta(cmdPulsoGaveta, 5, 20) = False Then
+		' The result is True when the write succeeded.
+		If EscreverNaPorta(cmdPulsoGaveta, Tam_cmdPulsoGaveta, AguardarQtosMs) = False Then
 			
 			ErroVerificado = False
 			
@@ -540,12 +535,12 @@ FimTeste:
 		
 		boPortaAberta = False
 		
-		cmb_CamadaLOG.SelectedIndex = 3
-		cmb_NivelDepuracaoLOG.SelectedIndex = 4
+		cmb_CamadaLOG.SelectedIndex = CAMADA_TODAS
+		cmb_NivelDepuracaoLOG.SelectedIndex = MECAF_NIVELMSG_MAXIMO
 		
 		' inicializa timeouts
-		txt_TimeoutRX.Text = CStr(2000)
-		txt_TimeoutTX.Text = CStr(5000)
+		txt_TimeoutRX.Text = CStr(ValorTimeOutRX)
+		txt_TimeoutTX.Text = CStr(ValorTimeOutTX)
 		
 		
 		' Abre porta de acordo com o que foi selecionado no administrador
