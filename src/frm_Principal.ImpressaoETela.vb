@@ -140,13 +140,13 @@ Partial Friend Class frm_Principal
 			n = vbLf
 			m = Chr(25)
 			A = 40
-			' With A = 40, PH is 40 and PL is 0, and PH goes out first.
-			PL = CByte(A / 256)
-			PH = CByte(A Mod 256)
+			' With A = 40, PL is 40 and PH is 0, and PL goes out first.
+			PH = CByte(A / 256)
+			PL = CByte(A Mod 256)
 			cmdGrafico = Chr(27) & "n"
 			cmdGrafico = cmdGrafico & n & m
+			cmdGrafico = cmdGrafico & Chr(PL)
 			cmdGrafico = cmdGrafico & Chr(PH)
-			cmdGrafico = cmdGrafico & Chr(Int(PL))
 			DadosGrafico = ""
 			I = 0
 			Do While I < 1000
@@ -243,11 +243,11 @@ Partial Friend Class frm_Principal
 			LCmdQRCode_Bufferzip = LCmdQRCode_ECC + 5
 			
 			'comando QRCode_Bufferzip
-			PL = CByte(Fix((StrQRCode_Tam + 3) / 256))
-			PH = CByte((StrQRCode_Tam + 3) Mod 256)
+			PH = CByte(Fix((StrQRCode_Tam + 3) / 256))
+			PL = CByte((StrQRCode_Tam + 3) Mod 256)
 			' The data comes from StrQRCode_Dados, not from TXT_Impressao, so edits in the text
 			' box do not change the printed code.
-			CMDQrcode_Bufferzip = C & Chr(PH) & Chr(PL) & "1P0" & StrQRCode_Dados
+			CMDQrcode_Bufferzip = C & Chr(PL) & Chr(PH) & "1P0" & StrQRCode_Dados
 			LCmdQRCode_Executar = LCmdQRCode_ECC + 5 + StrQRCode_Tam
 			CMDQrcode_Executar = C & Chr(3) & vbNullChar & "1Q0"
 			TamanhoCodigo = LCmdQRCode_ECC + 5
@@ -319,7 +319,7 @@ FimTeste:
 	''' </summary>
 	Private Function ImprimeDeArquivo(ByVal NomeArq As String) As Boolean
 		
-		Dim A As String
+		Dim DadosArquivo As String
 		Dim totalfile As Long
 		Dim totaldiff As Long
 		Dim nBytesRead As Long
@@ -339,9 +339,9 @@ FimTeste:
 				totalfile = LOF(1)
 				
 				' The whole file is read into memory and sent in a single write.
-				A = InputString(1, totalfile)
+				DadosArquivo = InputString(1, totalfile)
 				
-				If Not EscreverNaPorta(A, totalfile, AguardarQtosMs) Then
+				If Not EscreverNaPorta(DadosArquivo, totalfile, AguardarQtosMs) Then
 					ImprimeDeArquivo = False
 				End If
 				
@@ -361,7 +361,7 @@ FimTeste:
 				totaldiff = 0
 				Do
 					' read 3K file block, or what is left of the file: reading past its end is an error
-					A = InputString(1, Math.Min(TamBlocosLeituraArq, LOF(1) - Loc(1)))
+					DadosArquivo = InputString(1, Math.Min(TamBlocosLeituraArq, LOF(1) - Loc(1)))
 					' read till current file pointer
 					nBytesRead = Loc(1)
 					' The write size is how far the file position advanced since the previous block,
@@ -369,7 +369,7 @@ FimTeste:
 					nBytesWrite = nBytesRead - totaldiff
 					
 					' A failed write stops the loop and returns False. The file is still closed below.
-					If Not EscreverNaPorta(A, nBytesWrite, AguardarQtosMs) Then
+					If Not EscreverNaPorta(DadosArquivo, nBytesWrite, AguardarQtosMs) Then
 						
 						ImprimeDeArquivo = False
 						Exit Do
