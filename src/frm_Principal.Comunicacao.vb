@@ -151,7 +151,6 @@ Partial Friend Class frm_Principal
         Dim iRet As Integer
         Dim sBufferGarantia As String
         Dim nBytesRecebidos As Integer
-        LeraPorta = True
         bBuffer = ""
         TamLido = 0
         LeraPorta = False
@@ -318,13 +317,13 @@ Partial Friend Class frm_Principal
 #Region "Procedimentos para a manipulação do: TIMEOUT"
 
     ' Esta função tem objetivo de configurar o TimeOut das funções da MegenCom, que envolve "transmissão" e "recepção".
-    Private Function ConfigurarTimeoutRXTX(ByVal TimeoutRX As Object, _
+    Private Function ConfigurarTimeoutRXTX(ByVal TimeoutRX As Integer, _
                                            ByRef TimeoutTX As Integer) As Boolean
         Dim iRet As Integer
         ConfigurarTimeoutRXTX = True
 
         iRet = MEGENCOM32_ConfigurarTimeoutsRXTX(PortaComunicacao, _
-                                                 CType(TimeoutRX, Integer), _
+                                                 TimeoutRX, _
                                                  TimeoutTX)
         If iRet <> 0 Then
             MsgBox("FALHA: [ConfigurarTimeoutRXTX)] - Função: [MEGENCOM32_ConfigurarTimeoutsRXTX()]" + " - Retorno: [" + Str(iRet) + "]")

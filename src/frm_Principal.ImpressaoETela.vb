@@ -39,7 +39,6 @@ Partial Friend Class frm_Principal
 		Dim LenCodigoImpressao As Short
 		Dim TamanhoComando As Integer
 		Dim NomeArquivo As String
-		Dim msgErro As String
 		
 		
 		Imprime_Cupom = False
@@ -295,8 +294,7 @@ Partial Friend Class frm_Principal
 			
 		Else
 			
-			msgErro = "Escolha um tipo de impressão."
-			Call ExibeMsgErro(msgErro)
+			Call ExibeMsgErro("Escolha um tipo de impressão.")
 			GoTo FimTeste
 			
 		End If
@@ -395,47 +393,13 @@ FimTeste:
 	
 	Private Function Corta_Papel() As Boolean
 		
-		Dim ErroVerificado As Boolean
-		
-		ErroVerificado = False
-		
-		
-		' ErroVerificado ends up True when the write succeeded.
-		If EscreverNaPorta(cmdCortePapel, Tam_cmdCortePapel, AguardarQtosMs) = False Then
-			
-			ErroVerificado = False
-			
-		Else
-			
-			ErroVerificado = True
-			
-		End If
-		
-		
-		Corta_Papel = ErroVerificado
+		Corta_Papel = EscreverNaPorta(cmdCortePapel, Tam_cmdCortePapel, AguardarQtosMs)
 		
 	End Function
 	
 	Private Function PulsoDeGaveta() As Boolean
 		
-		Dim ErroVerificado As Boolean
-		
-		ErroVerificado = False
-		
-		
-		' The result is True when the write succeeded.
-		If EscreverNaPorta(cmdPulsoGaveta, Tam_cmdPulsoGaveta, AguardarQtosMs) = False Then
-			
-			ErroVerificado = False
-			
-		Else
-			
-			ErroVerificado = True
-			
-		End If
-		
-		
-		PulsoDeGaveta = ErroVerificado
+		PulsoDeGaveta = EscreverNaPorta(cmdPulsoGaveta, Tam_cmdPulsoGaveta, AguardarQtosMs)
 		
 	End Function
 	
@@ -499,9 +463,6 @@ FimTeste:
 	
 	
 	Private Sub frm_Principal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		Dim msgerro As String
-		Dim boOK As Boolean
-		
 		' The first three letters pick the interface. Any other prefix exits before the defaults,
 		' AbrirPorta and InitVariavelCmd run.
 		If Mid(PortaComunicacao, 1, 3) = "COM" Then
@@ -518,8 +479,7 @@ FimTeste:
 			
 		Else
 			
-			msgerro = "Escolha a interface de comunicação."
-			Call ExibeMsgErro(msgerro)
+			Call ExibeMsgErro("Escolha a interface de comunicação.")
 			Exit Sub
 			
 		End If
@@ -544,9 +504,8 @@ FimTeste:
 		
 		
 		' Abre porta de acordo com o que foi selecionado no administrador
-		boOK = AbrirPorta()
 		' Port settings are locked only when the port actually opened.
-		If boOK = True Then
+		If AbrirPorta() = True Then
 			Call DesabilitaBotoesPortaComunicacao()
 		End If
 		
