@@ -30,11 +30,11 @@ Partial Friend Class frm_Principal
 		Dim cmdGrafico As String
 		Dim DadosGrafico As String
 		Dim TamanhoGrafico As Short
+		Dim LCmdQRCode_Prefixo As Short
 		Dim LCmdQRCode_ECC As Short
 		Dim LCmdQRcode_Larg As Short
 		Dim LCmdQRCode_Bufferzip As Short
 		Dim LCmdQRCode_Executar As Short
-		Dim TamanhoCodigo As Short
 		
 		Dim LenCodigoImpressao As Short
 		Dim TamanhoComando As Integer
@@ -210,7 +210,7 @@ Partial Friend Class frm_Principal
 			C = Chr(27) & "(k"
 			
 			'Comando QRCode_ECC
-			LCmdQRCode_ECC = 3
+			LCmdQRCode_Prefixo = 3
 			' Any index other than 0 to 2, including -1 when nothing is selected, falls through to
 			' level "3".
 			If cmb_ECC_Escolhido.SelectedIndex = 0 Then
@@ -225,10 +225,10 @@ Partial Friend Class frm_Principal
 			' The pair Chr(3), NUL counts "1E" plus the level byte. The ECC, width and execute
 			' commands are 8 bytes each.
 			CMDQrcode_ECC = C & Chr(3) & vbNullChar & "1E" & Chr(Ecc)
-			' LCmdQRcode_Larg, LCmdQRCode_Bufferzip and TamanhoCodigo are all 8, and
-			' LCmdQRCode_Executar is 8 + StrQRCode_Tam. The total of 32 + StrQRCode_Tam matches
+			' LCmdQRCode_ECC, LCmdQRcode_Larg and LCmdQRCode_Executar are all 8, and
+			' LCmdQRCode_Bufferzip is 8 + StrQRCode_Tam. The total of 32 + StrQRCode_Tam matches
 			' the four commands only while StrQRCode_Tam is the length of StrQRCode_Dados.
-			LCmdQRcode_Larg = LCmdQRCode_ECC + 5
+			LCmdQRCode_ECC = LCmdQRCode_Prefixo + 5
 			
 			'Comando Qrcode_Largura
 			If Val(Edit_QRCode_Larg.Text) < 1 Or Val(Edit_QRCode_Larg.Text) > 19 Then
@@ -239,7 +239,7 @@ Partial Friend Class frm_Principal
 				QRCode_Larg = CByte(Val(Edit_QRCode_Larg.Text))
 			End If
 			CMDQrcode_Largura = C & Chr(3) & vbNullChar & "1C" & Chr(QRCode_Larg)
-			LCmdQRCode_Bufferzip = LCmdQRCode_ECC + 5
+			LCmdQRcode_Larg = LCmdQRCode_Prefixo + 5
 			
 			'comando QRCode_Bufferzip
 			PH = CByte(Fix((StrQRCode_Tam + 3) / 256))
@@ -247,13 +247,13 @@ Partial Friend Class frm_Principal
 			' The data comes from StrQRCode_Dados, not from TXT_Impressao, so edits in the text
 			' box do not change the printed code.
 			CMDQrcode_Bufferzip = C & Chr(PL) & Chr(PH) & "1P0" & StrQRCode_Dados
-			LCmdQRCode_Executar = LCmdQRCode_ECC + 5 + StrQRCode_Tam
+			LCmdQRCode_Bufferzip = LCmdQRCode_Prefixo + 5 + StrQRCode_Tam
 			CMDQrcode_Executar = C & Chr(3) & vbNullChar & "1Q0"
-			TamanhoCodigo = LCmdQRCode_ECC + 5
+			LCmdQRCode_Executar = LCmdQRCode_Prefixo + 5
 			
 			'Envia Comando para Pinter
 			cmdQRCode = CMDQrcode_ECC & CMDQrcode_Largura & CMDQrcode_Bufferzip & CMDQrcode_Executar
-			TamCmdQRCode = LCmdQRcode_Larg + LCmdQRCode_Bufferzip + LCmdQRCode_Executar + TamanhoCodigo
+			TamCmdQRCode = LCmdQRCode_ECC + LCmdQRcode_Larg + LCmdQRCode_Bufferzip + LCmdQRCode_Executar
 			cmdTextoImpressao = cmdQRCode
 			TamanhoComando = TamCmdQRCode
 			
